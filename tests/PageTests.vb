@@ -87,6 +87,11 @@ Public Class PageTests
 
         user.Search(threeDaysAgo, today, gateway:=(gateway + 1).ToString())
         Assert.Equal({"B"}, user.Rows().Keys.ToArray())
+
+        ' A search that fails (the day after 31/12/9999 can't be held) shows no rows from before, and says so.
+        user.Search(threeDaysAgo, "31/12/9999")
+        Assert.Empty(user.Rows())
+        Assert.Contains("alert('Search failed. Please try again.');", user.Html)
     End Sub
 
     <Fact>

@@ -162,7 +162,10 @@ Public Class OnlinePaymentSearch
             rptpat.DataBind()
 
         Catch ex As Exception
-
+            ' A failed search shows no rows from an earlier search, and tells the user.
+            rptpat.DataSource = New DataTable
+            rptpat.DataBind()
+            _genFun.RunScript(Me, "alert('Search failed. Please try again.');", False)
         End Try
 
     End Sub
