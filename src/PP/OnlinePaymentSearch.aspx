@@ -34,7 +34,7 @@ td
         
 .truncate {
      white-space: nowrap;
-   overvisiblflow: hidden;
+   overflow: hidden;
    text-overflow: ellipsis;
 }
 
